@@ -462,7 +462,7 @@ Public Class CFGFile
                         Process_MULTIPLY()
                     Case CFGEnums.TT.ttSHIFTLEFT
                         Process_SHIFTLEFT()
-                    Case CFGEnums.TT.ttSHIFTLEFT
+                    Case CFGEnums.TT.ttSHIFTRIGHT
                         Process_SHIFTRIGHT()
                     Case CFGEnums.TT.ttSUBTRACT
                         Process_SUBTRACT()
@@ -1306,6 +1306,11 @@ Public Class CFGFile
     Private Sub Process_ELSE()
         Dim oldState As Integer
 
+        If IfStack.Count = 0 Then
+            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgUnableToProcessThisIfBlock"), CurrentLine, Me)
+            CurrentLine.HasErrors = True
+            Exit Sub
+        End If
         oldState = CInt(IfStack.Peek())
         IfStack.Pop()
 
@@ -1353,7 +1358,7 @@ Public Class CFGFile
     Private Sub Process_ELIF()
         Dim theToken As CFGToken
 
-        If Not (IfStack.Peek() = IfStackStates.StartState) Then
+        If IfStack.Count = 0 OrElse Not (IfStack.Peek() = IfStackStates.StartState) Then
             'Elif must be after a if line
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgUnableToProcessLineElif"), CurrentLine, Me)
             CurrentLine.HasErrors = True
@@ -2982,11 +2987,11 @@ Public Class CFGFile
             ' With a level, each file is processed at levelToInclude; otherwise -999 is passed in
             ' place of a level.
             If isFileNameWithWildCard Then
-                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(path_nofile) & Utilities.GetResourceString("TXT_MsgIsIncluding") & levelToInclude, CurrentLine, Me)
+                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(path_nofile) & Utilities.GetResourceString("TXT_MsgWithLevel") & levelToInclude, CurrentLine, Me)
                 'Call Workspace to process the file passing the current level to process
                 ParentWorkspace.Process_File(path_nofile, Me, levelToInclude)
             Else
-                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgWithLevel") & Utilities.FilenameFromPath(path_nofile), CurrentLine, Me)
+                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(path_nofile), CurrentLine, Me)
                 'Call Workspace to process the file without the current level
                 ParentWorkspace.Process_File(path_nofile, Me, -999)
             End If
@@ -3146,7 +3151,9 @@ Public Class CFGFile
     Private Function Process_Next_ELIF() As Boolean
         'Checking the State of the stack if = true then we can process the elif line
         'Otherwise the if structure not processed
-        If IfStack.Peek() = IfStackStates.TrueState Then
+        If IfStack.Count = 0 Then
+            Return True
+        ElseIf IfStack.Peek() = IfStackStates.TrueState Then
             'If the top level if was already set to True, then subsequent levels can not be True
             'Switch from TRUE to False
             IfStack.Pop()
