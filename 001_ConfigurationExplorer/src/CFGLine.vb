@@ -184,7 +184,7 @@ Public Class CFGLine
             Fail()
             Return False
         End If
-        AddGrouped(Tokens, items, CFGEnums.TT.ttStringWithParenthesis)
+        AddGrouped(Tokens, items, CFGEnums.TT.ttString)
         Return True
     End Function
 
