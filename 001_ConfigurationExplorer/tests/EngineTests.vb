@@ -48,12 +48,14 @@ Public Class EngineTests
             "B + y",
             "C = $(A)/sub",
             "D = ${B}",
+            "E = a(x){y}""z""",
             "B = changed"))
         Assert.Equal("zero;one;two", wrk.Get_Variable("A").Value)
         Assert.Equal("changed", wrk.Get_Variable("B").Value)
         Assert.Equal("$(A)/sub", wrk.Get_Variable("C").Value)
         Assert.Equal("zero;one;two\sub", wrk.Get_Variable("C").FinalExpansion)
         Assert.Equal("x y", wrk.Get_Variable("D").Value)
+        Assert.Equal("a(x){y}""z""", wrk.Get_Variable("E").Value)
     End Sub
     <Fact>
     Public Sub IncludesLevelsAndConditions()
@@ -64,7 +66,7 @@ Public Class EngineTests
             "%level 1",
             "%include $(_INC)*.cfg level 3",
             "%include same.cfg",
-            "%if defined (FROM_A) && exists ($(_INC)a.cfg)",
+            "%if defined (FROM_A) && exists ($(_INC)a.cfg) && exists (same.cfg)",
             "  BRANCH = if",
             "%elif defined (FROM_B)",
             "  BRANCH = elif",
@@ -78,10 +80,10 @@ Public Class EngineTests
             "%else",
             "  CMP = 7",
             "%endif",
-            "%if 7 / 2 == 3 && $(CMP) >= 7 && !defined (NOPE)",
+            "%if 7 / 2 == 3 && 10 - 3 == 7 && 1.5 + 2.7 == 4 && ""1.0"" == 1 && $(CMP) >= 7 && !defined (NOPE)",
             "  MATH = ok",
             "%endif",
-            "%level user")
+            "%level  User ")
         Dim wrk As New CFGWorkspace
         Dim inc As New CFGVariable(wrk)
         inc.Name = "_INC" : inc.SetValue(Path.Combine(Folder, "inc") & "/", 0) : inc.IsDefined = True
@@ -188,6 +190,7 @@ Public Class EngineTests
             "%endif",
             "%include $(NOSUCH)x.cfg",
             "%bogus",
+            "%level 5",
             "this is no line",
             "%if $(NOSUCH) == ""x""",
             "%endif",
@@ -200,7 +203,7 @@ Public Class EngineTests
                 If ev.ParentLine IsNot Nothing Then problems.Add(ev.ParentLine.LineNumber)
             End If
         Next
-        For Each lineNo As Integer In {1, 2, 3, 6, 7, 8, 9}
+        For Each lineNo As Integer In {1, 2, 3, 6, 7, 8, 9, 10}
             Assert.Contains(lineNo, problems)
         Next
     End Sub
