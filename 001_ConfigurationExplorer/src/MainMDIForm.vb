@@ -13,7 +13,7 @@ Public Class MainMDIForm
         InterfaceControler.MF = Me
         Text = "Configuration Explorer"
         IsMdiContainer = True
-        Size = New Size(1024, 720)
+        Size = New Size(1200, 840)
 
         Dim fileMenu As New ToolStripMenuItem("&File")
         fileMenu.DropDownItems.Add(GetResourceString("TXT_ProcessConfiguration"), Nothing, AddressOf ProcessConfiguration_Click)
