@@ -1,0 +1,121 @@
+''' <summary>
+''' The lists WorkspaceSelector reads from an application's folders, and the workspace processed
+''' from what it lists, over the stand-in applications in stubs/. The applications are
+''' registered in memory only; the settings are not saved.
+''' </summary>
+Public Class SelectorTests
+    Implements IDisposable
+
+    Private ReadOnly Settings As Object = GetType(CESettings).Assembly.GetType("ConfigurationExplorer.My.MySettings").GetProperty("Default").GetValue(Nothing)
+    Private ReadOnly SavedApplications As String = Settings("Applications")
+    Private ReadOnly App As New Windows.Forms.ComboBox, User As New Windows.Forms.ComboBox, Project As New Windows.Forms.ComboBox
+    Private ReadOnly Connect As New Windows.Forms.CheckBox, OK As New Windows.Forms.Button
+    Private ReadOnly Selector As New WorkspaceSelector
+
+    Public Sub New()
+        Dim stubs As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(stubs, "stubs"))
+            stubs = Path.GetDirectoryName(stubs.TrimEnd(Path.DirectorySeparatorChar))
+        End While
+        stubs = Path.Combine(stubs, "stubs")
+        Settings("Applications") = "SampleApp|" & Path.Combine(stubs, "SampleApp") & "|0" & vbLf &
+            "SampleConnectApp|" & Path.Combine(stubs, "SampleConnectApp") & "|1" & vbLf &
+            "NoFolder|" & Path.Combine(stubs, "NoSuchFolder") & "|0"
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Settings("Applications") = SavedApplications
+    End Sub
+
+    'Chooses the application as the selector's box does, then lists its users and projects.
+    Private Sub Choose(ByVal name As String, Optional ByVal local As Boolean = False, Optional ByVal oob As Boolean = False)
+        Selector.FillVerticalsCombo(App)
+        App.SelectedIndex = App.FindStringExact(name)
+        Selector.VerticalSelected2(App, User, Connect, local, oob)
+        Selector.UserSelected(App, User, Project, local, oob, Connect.Checked, OK)
+    End Sub
+
+    Private Shared Function Items(ByVal box As Windows.Forms.ComboBox) As String()
+        Dim list As New List(Of String)
+        For Each x As Object In box.Items
+            list.Add(x.ToString())
+        Next
+        Return list.ToArray()
+    End Function
+
+    <Fact>
+    Public Sub V8iListsUsersAndProjectsOfTheFolderLocalAndOobChoose()
+        Choose("SampleApp")
+        Assert.False(Connect.Checked)
+        Assert.IsType(Of CFGEnums.ShortVertical)(App.SelectedItem)
+        Assert.Equal({"alice", "bob"}, Items(User))
+        Assert.Equal({"bridge", "tower", UserProjectSelector.NoProject}, Items(Project))
+        Assert.Equal("bridge", Project.Text)
+        Assert.True(OK.Enabled)
+
+        Choose("SampleApp", local:=True)
+        Assert.Equal({"carol"}, Items(User))
+        Assert.Equal({"harbor", UserProjectSelector.NoProject}, Items(Project))
+
+        Choose("SampleApp", oob:=True)
+        Assert.Equal({"demo"}, Items(User))
+        Assert.Equal({"example", UserProjectSelector.NoProject}, Items(Project))
+    End Sub
+
+    <Fact>
+    Public Sub ConnectListsWorkspacesAndTheWorksetsOfTheChosenOne()
+        Choose("SampleConnectApp")
+        Assert.True(Connect.Checked)
+        Assert.Equal({"Civil", "Plant", UserProjectSelector.NoWorkspace}, Items(User))
+        Assert.Equal({"Rail", "Road", UserProjectSelector.NoWorkset}, Items(Project))
+
+        User.Text = "Plant"
+        Selector.UserSelected(App, User, Project, False, False, Connect.Checked, OK)
+        Assert.Equal({"Pumps", UserProjectSelector.NoWorkset}, Items(Project))
+        Assert.Equal("Pumps", Project.Text)
+
+        User.Text = UserProjectSelector.NoWorkspace
+        Selector.UserSelected(App, User, Project, False, False, Connect.Checked, OK)
+        Assert.Equal({UserProjectSelector.NoWorkset}, Items(Project))
+    End Sub
+
+    <Fact>
+    Public Sub MissingFolderOrRemovedApplicationLeavesNothingToChoose()
+        Choose("NoFolder")
+        Assert.Empty(Items(User))
+        Assert.Equal({UserProjectSelector.NoProject}, Items(Project))
+
+        Choose("SampleApp")
+        Settings("Applications") = ""
+        Selector.VerticalSelected2(App, User, Connect, False, False)
+        Selector.UserSelected(App, User, Project, False, False, Connect.Checked, OK)
+        Assert.Empty(Items(User))
+        Assert.Empty(Items(Project))
+        Assert.False(OK.Enabled)
+        Assert.Null(Utilities.GetWorkspace(App, User, Project, False, False, False))
+    End Sub
+
+    <Fact>
+    Public Sub ProcessWorkspaceGivesTheChosenUsersAndProjectsValues()
+        Choose("SampleApp")
+        User.SelectedIndex = User.FindStringExact("bob")
+        Project.SelectedIndex = Project.FindStringExact("tower")
+        Dim wrk As CFGWorkspace = Utilities.GetWorkspace(App, User, Project, False, False, False)
+        wrk.ProcessWorkspace(Nothing, -999, False)
+        Assert.Equal("bob", wrk.Get_Variable("APP_USERNAME").Value)
+        Assert.Equal(4, wrk.Get_Variable("APP_USERNAME").Level)
+        Assert.Equal("tower", wrk.Get_Variable("APP_PROJECTNAME").Value)
+        Assert.Equal("tower-bob", wrk.Get_Variable("APP_USERPREF").FinalExpansion)
+        For Each ev As CFGEvent In wrk.CFGEvents
+            Assert.True(ev.EType <> CFGEnums.CFGEventType.cfgError AndAlso ev.EType <> CFGEnums.CFGEventType.cfgCritical, ev.Description)
+        Next
+
+        Choose("SampleConnectApp")
+        User.SelectedIndex = User.FindStringExact("Civil")
+        Project.SelectedIndex = Project.FindStringExact("Road")
+        wrk = Utilities.GetWorkspace(App, User, Project, False, False, False)
+        wrk.ProcessWorkspace(Nothing, -999, False)
+        Assert.Equal("Civil", wrk.Get_Variable("APP_WORKSPACENAME").Value)
+        Assert.Equal("Road", wrk.Get_Variable("APP_WORKSETNAME").Value)
+    End Sub
+End Class
