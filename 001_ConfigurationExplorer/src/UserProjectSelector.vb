@@ -283,9 +283,8 @@ Public Class UserProjectSelector
 
 
     Private Sub chkConnect_CheckedChanged(sender As Object, e As EventArgs) Handles chkConnect.CheckedChanged
-        If Not Me.Update_Enabled Then Return
-        Me.Cursor = Cursors.WaitCursor
-        Application.DoEvents()
+        ' The labels follow the box even while updates are off, so an application chosen before the
+        ' dialog opened shows its own terms.
         If Me.chkConnect.Checked Then
             Me.Label2.Text = "Workset:"
             Me.Label1.Text = "Workspace:"
@@ -295,6 +294,9 @@ Public Class UserProjectSelector
             Me.Label1.Text = "User:"
             Me.LabelConnect.Text = "V8i App"
         End If
+        If Not Me.Update_Enabled Then Return
+        Me.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
         Update_Selection()
         Me.Cursor = Cursors.Default
 

@@ -1,3 +1,6 @@
+'The tests share the program's workspaces and settings, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The engine over a tree of configuration files written for each test.
 ''' </summary>
