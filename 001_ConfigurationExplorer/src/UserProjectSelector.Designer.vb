@@ -143,7 +143,6 @@ Partial Class UserProjectSelector
         Me.cmbApplication.DataBindings.Add(New System.Windows.Forms.Binding("Text", My.MySettings.Default, "ChosenVertical", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.cmbApplication.DropDownWidth = 450
         Me.cmbApplication.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmbApplication.ItemHeight = 16
         Me.cmbApplication.Location = New System.Drawing.Point(6, 73)
         Me.cmbApplication.MaxDropDownItems = 25
         Me.cmbApplication.Name = "cmbApplication"
@@ -159,7 +158,6 @@ Partial Class UserProjectSelector
         Me.cmbProject.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
         Me.cmbProject.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
         Me.cmbProject.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmbProject.ItemHeight = 16
         Me.cmbProject.Location = New System.Drawing.Point(6, 164)
         Me.cmbProject.MaxDropDownItems = 25
         Me.cmbProject.Name = "cmbProject"
