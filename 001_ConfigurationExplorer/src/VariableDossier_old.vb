@@ -347,7 +347,14 @@ Public Class VariableDossier_old
         TextBox1.Location = New System.Drawing.Point((Me.Width - TextBox1.Width) \ 2, TextBox1.Location.Y)
     End Sub
 
-    Private Sub DataGridView4_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellContentDoubleClick
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        ' Mono sizes a grid's columns to their cells only while the grid is on screen.
+        For Each c As Control In TabControl1.SelectedTab.Controls
+            If TypeOf c Is DataGridView Then CType(c, DataGridView).AutoResizeColumns()
+        Next
+    End Sub
+
+    Private Sub DataGridView4_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
@@ -373,7 +380,7 @@ Public Class VariableDossier_old
         End With
     End Sub
 
-    Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellContentDoubleClick
+    Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
