@@ -62,6 +62,7 @@ Public Class VariableDossier_old
         Label3.Text = Trim(GetVariableLongDescription(Variable.Name))
 
         ' Shows levels 0 to 4, so Variable.Values must hold at least five entries.
+        RichTextBox1.Clear()
         For i = 0 To 4
             RichTextBox1.Text = RichTextBox1.Text & GetResourceString("TXT_LabelLevel") & CStr(i) & ":  " & Variable.Values(i) & vbLf & vbLf
         Next
@@ -531,6 +532,18 @@ Public Class VariableDossier_old
         End With
 
         ExcelExporter.DataGridExport(DataGridView2, GetResourceString("TXT_VariableHistory"), FileName)
+        MessageBox.Show(GetResourceString("TXT_MsgFileExportComplete"), GetResourceString("TXT_MsgDone"))
+    End Sub
+
+    Private Sub ToTextFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToTextFileToolStripMenuItem.Click
+        If Variable Is Nothing OrElse Variable.ParentWorkspace Is Nothing Then Exit Sub
+        Using dialog As New SaveFileDialog
+            dialog.Title = "Save Variable History To Text File"
+            dialog.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
+            dialog.FileName = Variable.ParentWorkspace.VertData.Name & "-" & Variable.ParentWorkspace.VertData.User & "-" & Variable.ParentWorkspace.VertData.Project & ".txt"
+            If dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+            ExcelExporter.DataGridTextExport(DataGridView2, dialog.FileName)
+        End Using
         MessageBox.Show(GetResourceString("TXT_MsgFileExportComplete"), GetResourceString("TXT_MsgDone"))
     End Sub
 
