@@ -62,6 +62,7 @@ Public Class VariableDossier_old
         Label3.Text = Trim(GetVariableLongDescription(Variable.Name))
 
         ' Shows levels 0 to 4, so Variable.Values must hold at least five entries.
+        RichTextBox1.Clear()
         For i = 0 To 4
             RichTextBox1.Text = RichTextBox1.Text & GetResourceString("TXT_LabelLevel") & CStr(i) & ":  " & Variable.Values(i) & vbLf & vbLf
         Next
@@ -347,7 +348,14 @@ Public Class VariableDossier_old
         TextBox1.Location = New System.Drawing.Point((Me.Width - TextBox1.Width) \ 2, TextBox1.Location.Y)
     End Sub
 
-    Private Sub DataGridView4_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellContentDoubleClick
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        ' Mono sizes a grid's columns to their cells only while the grid is on screen.
+        For Each c As Control In TabControl1.SelectedTab.Controls
+            If TypeOf c Is DataGridView Then CType(c, DataGridView).AutoResizeColumns()
+        Next
+    End Sub
+
+    Private Sub DataGridView4_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
@@ -373,7 +381,7 @@ Public Class VariableDossier_old
         End With
     End Sub
 
-    Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellContentDoubleClick
+    Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
@@ -524,6 +532,18 @@ Public Class VariableDossier_old
         End With
 
         ExcelExporter.DataGridExport(DataGridView2, GetResourceString("TXT_VariableHistory"), FileName)
+        MessageBox.Show(GetResourceString("TXT_MsgFileExportComplete"), GetResourceString("TXT_MsgDone"))
+    End Sub
+
+    Private Sub ToTextFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToTextFileToolStripMenuItem.Click
+        If Variable Is Nothing OrElse Variable.ParentWorkspace Is Nothing Then Exit Sub
+        Using dialog As New SaveFileDialog
+            dialog.Title = "Save Variable History To Text File"
+            dialog.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
+            dialog.FileName = Variable.ParentWorkspace.VertData.Name & "-" & Variable.ParentWorkspace.VertData.User & "-" & Variable.ParentWorkspace.VertData.Project & ".txt"
+            If dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
+            ExcelExporter.DataGridTextExport(DataGridView2, dialog.FileName)
+        End Using
         MessageBox.Show(GetResourceString("TXT_MsgFileExportComplete"), GetResourceString("TXT_MsgDone"))
     End Sub
 
