@@ -2,23 +2,7 @@
 ''' Saving and loading workspaces (WorkspaceExport) and the rows of the compare window.
 ''' </summary>
 Public Class CompareTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "cmptests-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Folder, True)
-    End Sub
-
-    Private Function Write(ByVal name As String, ByVal ParamArray lines As String()) As String
-        Dim p As String = Path.Combine(Folder, name)
-        File.WriteAllLines(p, lines)
-        Return p
-    End Function
+    Inherits TempFolderTest
 
     Private Function Process(ByVal file As String) As CFGWorkspace
         Dim wrk As New CFGWorkspace

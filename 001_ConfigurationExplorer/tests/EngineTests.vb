@@ -5,24 +5,7 @@
 ''' The engine over a tree of configuration files written for each test.
 ''' </summary>
 Public Class EngineTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "cfgtests-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub New()
-        Directory.CreateDirectory(Folder)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Folder, True)
-    End Sub
-
-    Private Function Write(ByVal name As String, ByVal ParamArray lines As String()) As String
-        Dim p As String = Path.Combine(Folder, name)
-        Directory.CreateDirectory(Path.GetDirectoryName(p))
-        File.WriteAllLines(p, lines)
-        Return p
-    End Function
+    Inherits TempFolderTest
 
     'Processes a file the way an include does: New CFGFile(wrk), FilePath, ProcessFile.
     Private Function Process(ByVal file As String) As CFGWorkspace
