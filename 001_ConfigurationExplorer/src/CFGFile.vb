@@ -3146,7 +3146,8 @@ Public Class CFGFile
     ''' <summary>
     ''' Changes the stack only when the top is TrueState: the top becomes FalseState so the rest of
     ''' the structure is skipped, and False is returned. In StartState it returns True and in
-    ''' FalseState it returns False, reading only.
+    ''' FalseState it returns False, reading only. With no if open it returns True, so that
+    ''' Process_ELIF reports the elif.
     ''' </summary>
     Private Function Process_Next_ELIF() As Boolean
         'Checking the State of the stack if = true then we can process the elif line
