@@ -76,6 +76,8 @@ Public Class DossierTests
         Assert.Equal({"$(BASE)one|12|/opt/app/one", "$(BASE)two|12|/opt/app/two"}, Cells("DataGridView1"))
         Assert.Equal({"BASE|1|"}, Cells("DataGridView3"))
         Assert.Equal("1", Ctl("Label5").Text)
+        'A variable with no row in variables.csv has no description, category or application.
+        Assert.Equal({"", "", ""}, {Ctl("Label3").Text, Ctl("Label1").Text, Ctl("Label12").Text})
         Assert.Equal("# " & MainFile & vbLf & "3: PATH_A = $(BASE)one" & vbTab & vbTab & vbLf & vbLf &
                      "# " & IncFile & vbLf & "1: PATH_A > $(BASE)two" & vbTab & vbTab & "# second" & vbLf, Slashes(Ctl("ConfigFileRTB").Text))
 
@@ -98,6 +100,13 @@ Public Class DossierTests
         Assert.NotNull(opened)
         Assert.Equal("BASE", Ctl("TextBox1", opened).Text)
         opened.Dispose()
+
+        'One with a row in the shipped variables.csv shows that row.
+        Using root As New VariableDossier_old(CFGEnums.WorkspaceType.Current, "_APP_ROOT")
+            root.Show()
+            Assert.Equal({"The folder the application is installed in; defined by the program before the root file is read", "Workspace", "Both"},
+                         {Ctl("Label3", root).Text, Ctl("Label1", root).Text, Ctl("Label12", root).Text})
+        End Using
 
         'F5 shows the levels again rather than adding them to what the box held.
         Dim levels As String = Ctl("RichTextBox1").Text

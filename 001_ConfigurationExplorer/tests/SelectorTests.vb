@@ -11,9 +11,9 @@ Public Class SelectorTests
     Private ReadOnly App As New Windows.Forms.ComboBox, User As New Windows.Forms.ComboBox, Project As New Windows.Forms.ComboBox
     Private ReadOnly Connect As New Windows.Forms.CheckBox, OK As New Windows.Forms.Button
     Private ReadOnly Selector As New WorkspaceSelector
+    Private ReadOnly stubs As String = AppDomain.CurrentDomain.BaseDirectory
 
     Public Sub New()
-        Dim stubs As String = AppDomain.CurrentDomain.BaseDirectory
         While Not Directory.Exists(Path.Combine(stubs, "stubs"))
             stubs = Path.GetDirectoryName(stubs.TrimEnd(Path.DirectorySeparatorChar))
         End While
@@ -25,6 +25,7 @@ Public Class SelectorTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Settings("Applications") = SavedApplications
+        Settings.Save()
     End Sub
 
     'Chooses the application as the selector's box does, then lists its users and projects.
@@ -117,5 +118,42 @@ Public Class SelectorTests
         wrk.ProcessWorkspace(Nothing, -999, False)
         Assert.Equal("Civil", wrk.Get_Variable("APP_WORKSPACENAME").Value)
         Assert.Equal("Road", wrk.Get_Variable("APP_WORKSETNAME").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ApplicationManagerAddsAndRemovesWhatTheSelectorLists()
+        Using wizard As New AppWizard
+            wizard.Show()
+            Dim ctl = Function(name As String) GetType(AppWizard).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wizard)
+            Dim folder As String = Path.Combine(stubs, "SampleConnectApp")
+            ctl("txtName").Text = "Added"
+            ctl("txtFolder").Text = folder
+            ctl("chkConnect").Checked = True
+            ctl("btnAdd").PerformClick()
+            Dim added As CFGEnums.Vertical = CESettings.GetVerts().Find(Function(v) v.Name = "Added")
+            Assert.Equal(folder, added.ExePath)
+            Assert.True(added.CONNECT)
+            Choose("Added")
+            Assert.True(Connect.Checked)
+            Assert.Equal({"Civil", "Plant", UserProjectSelector.NoWorkspace}, Items(User))
+
+            'An empty name gives a message (closed here as soon as it shows) and adds nothing.
+            Dim closer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+                                            If f IsNot wizard Then f.Close() : Exit For
+                                        Next
+                                    End Sub
+            closer.Start()
+            ctl("txtName").Text = " "
+            ctl("txtFolder").Text = folder
+            ctl("btnAdd").PerformClick()
+            closer.Dispose()
+            Assert.Equal(4, CESettings.GetVerts().Count)
+
+            ctl("lvApps").Items(3).Selected = True
+            ctl("btnRemove").PerformClick()
+            Assert.Equal({"SampleApp", "SampleConnectApp", "NoFolder"}, CESettings.GetVerts().ConvertAll(Function(v) v.Name).ToArray())
+        End Using
     End Sub
 End Class
