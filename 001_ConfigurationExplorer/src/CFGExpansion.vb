@@ -595,7 +595,7 @@ Imports System.Environment
         If t.TokenType = CFGEnums.TT.ttStringWithParenthesis OrElse t.TokenType = CFGEnums.TT.ttStringWithBrackets Then
             v = ParentWorkspace.Get_Variable(Trim(t.Value))
             If v IsNot Nothing Then
-                v.Expand(CurrentLevel)
+                Return v.Expand(CurrentLevel)
             Else
                 Return Nothing
             End If

@@ -826,9 +826,9 @@ Public Class CFGFile
         End If
 
         Dim variable As CFGVariable = ParentWorkspace.Get_Variable(newName.value)
-        Dim varIsNew As Boolean = True
+        Dim varIsNew As Boolean = False
         If variable Is Nothing Then
-            varIsNew = False
+            varIsNew = True
             variable = New CFGVariable(ParentWorkspace)
             variable.Name = UCase(newName.value)
             variable.Level = CurrentLevel
@@ -1091,8 +1091,8 @@ Public Class CFGFile
             CurrentLevel = value
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgLevelChange, Utilities.GetResourceString("TXT_MsgLevelChangedTo") & CurrentLevel, CurrentLine, Me)
         ElseIf Array.IndexOf(Level_names, (Trim(theToken.value)).ToLower()) <> -1 Then
-            'The level name is supported
-            CurrentLevel = value
+            'The level name is supported; role and user are the last level, 4
+            CurrentLevel = Math.Min(Array.IndexOf(Level_names, (Trim(theToken.value)).ToLower()), 4)
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgLevelChange, Utilities.GetResourceString("TXT_MsgLevelChangedTo") & CurrentLevel, CurrentLine, Me)
         Else
             'Error out, invalid LEVEL assignment
@@ -1472,7 +1472,7 @@ Public Class CFGFile
         theToken2 = CType(Operand_Stack.Pop(), CFGToken)
 
         If Not (theToken1.TokenType = CFGEnums.TT.ttBoolean) And Not (theToken1.TokenType = CFGEnums.TT.ttStringWithParenthesis) And (Not (theToken1.TokenType = CFGEnums.TT.ttString) And Not (theToken1.Value = "0") And Not (theToken1.Value = "1")) OrElse
-            Not (theToken2.TokenType = CFGEnums.TT.ttBoolean) And Not (theToken2.TokenType = CFGEnums.TT.ttStringWithParenthesis) And (Not (theToken2.TokenType = CFGEnums.TT.ttString) And Not (theToken2.Value = "0") And Not (theToken2.Value = "2")) Then
+            Not (theToken2.TokenType = CFGEnums.TT.ttBoolean) And Not (theToken2.TokenType = CFGEnums.TT.ttStringWithParenthesis) And (Not (theToken2.TokenType = CFGEnums.TT.ttString) And Not (theToken2.Value = "0") And Not (theToken2.Value = "1")) Then
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgUnableToProcessLineAND"), CurrentLine, Me)
             CurrentLine.HasErrors = True
             Exit Sub
@@ -3118,7 +3118,7 @@ Public Class CFGFile
                         ParentList.Add(var.Name, var.Name)
                     End If
                     'If parent is entered above then can be expanded below
-                    var.Expand(CurrentLevel)
+                    Return var.Expand(CurrentLevel)
                     'Expending here to account for nested variable string values
                     'Example: $(CONCAT;3;a;:var@(;);_) => This processing of var@(;) wasn't done
                 Else

@@ -154,7 +154,7 @@ Public Class CFGLine
                 If lm.Success Then Tokens.Add(NewToken(CFGEnums.TT.ttLevelNo, CFGEnums.TokenGroup.tgOperand, LevelNumber(lm.Groups(2).Value)))
             Case "level"
                 Tokens.Add(NewToken(CFGEnums.TT.ttLEVEL, CFGEnums.TokenGroup.tgOperator, "level", P_STATEMENT))
-                If rest <> "" Then Tokens.Add(NewToken(CFGEnums.TT.ttString, CFGEnums.TokenGroup.tgOperand, LevelNumber(rest)))
+                If rest <> "" Then Tokens.Add(NewToken(CFGEnums.TT.ttString, CFGEnums.TokenGroup.tgOperand, Trim(rest)))
             Case "lock"
                 Tokens.Add(NewToken(CFGEnums.TT.ttLOCK, CFGEnums.TokenGroup.tgOperator, "lock", P_STATEMENT))
                 AddArgument(rest)

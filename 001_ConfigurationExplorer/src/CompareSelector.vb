@@ -277,22 +277,23 @@ Public Class CompareSelector
     End Sub
 
     Private Sub OnCompareSelectorLoad(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' With no items, all three texts of that workspace are cleared. ignore_update is still
-        ' True, so these changes start no selector calls.
-        If cmb_APP1.Items.Count = 0 Then
+        ' The lists are filled in Shown. With no items and no saved application, all three texts
+        ' of that workspace are cleared; a saved application, user and project are kept for Shown.
+        ' ignore_update is still True, so these changes start no selector calls.
+        If cmb_APP1.Items.Count = 0 AndAlso cmb_APP1.Text = Nothing Then
             cmb_APP1.Text = ""
             cmb_Proj1.Text = ""
             cmb_User1.Text = ""
-        Else
+        ElseIf cmb_APP1.Items.Count > 0 Then
             cmb_APP1.Text = cmb_APP1.Items.Item(0).Text
             cmb_Proj1.Text = cmb_Proj1.Items.Item(0).Text
             cmb_User1.Text = cmb_User1.Items.Item(0).Text
         End If
-        If cmb_APP2.Items.Count = 0 Then
+        If cmb_APP2.Items.Count = 0 AndAlso cmb_APP2.Text = Nothing Then
             cmb_APP2.Text = ""
             cmb_Proj2.Text = ""
             cmb_User2.Text = ""
-        Else
+        ElseIf cmb_APP2.Items.Count > 0 Then
             cmb_APP2.Text = cmb_APP2.Items.Item(0).Text
             cmb_Proj2.Text = cmb_Proj2.Items.Item(0).Text
             cmb_User2.Text = cmb_User2.Items.Item(0).Text

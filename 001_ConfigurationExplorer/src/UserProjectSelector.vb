@@ -105,6 +105,8 @@ Public Class UserProjectSelector
 
             End With
         End If
+        ' The lists are filled, so from here on the checkboxes reload them.
+        Update_Enabled = True
 
         InterfaceControler.MF.Cursor = Cursors.Default
         Me.Cursor = Cursors.Default

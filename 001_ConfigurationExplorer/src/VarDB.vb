@@ -34,5 +34,6 @@ Public Class VarDB
                 If Not VariableDB.Contains(dbentry.Name) Then VariableDB.Add(dbentry, dbentry.Name)
             End If
         End While
+        SR.Close()
     End Sub
 End Class

@@ -141,11 +141,10 @@ Public Class VariableDossier_old
                 If cfgev.Variable.Name = Variable.Name Then
                     i = d.NewRow
 
-                    ' Pads the UID to four digits and keeps the last four, so 7 shows as 0007 and
-                    ' 12345 as 2345. The menu handlers read this column back as the key into
-                    ' CFGEvents.
-                    UniqueID = "0000" & cfgev.UID.ToString()
-                    i.Item(0) = UniqueID.Substring(UniqueID.Length - 4)
+                    ' Pads the UID to at least four digits, so 7 shows as 0007 and 12345 stays
+                    ' 12345. The menu handlers read this column back as the key into CFGEvents.
+                    UniqueID = cfgev.UID.ToString("0000")
+                    i.Item(0) = UniqueID
 
                     i.Item(1) = cfgev.Description
                     If Not cfgev.ParentFile Is Nothing Then i.Item(2) = cfgev.ParentFile.FilePath
@@ -513,7 +512,7 @@ Public Class VariableDossier_old
     Private Sub ToExcelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToExcelToolStripMenuItem.Click
         Dim FileName As String
 
-        If Variable.ParentWorkspace Is Nothing Then Exit Sub
+        If Variable Is Nothing OrElse Variable.ParentWorkspace Is Nothing Then Exit Sub
         With SaveFileDialog1
             .Title = GetResourceString("TXT_MsgSaveVariableListToExcel")
             .InitialDirectory = GetResourceString("TXT_CDrive")
@@ -632,12 +631,11 @@ Public Class VariableDossier_old
             For Each event2 In Variable.ParentWorkspace.CFGEvents
                 If Not event2.Variable Is Nothing Then
                     If event2.Variable.Name = Variable.Name Then
-                        If Not event2.VarValue = Nothing Then
-                            ' Matches case-insensitively in either direction and opens only the
-                            ' first matching event. Like treats ?, #, * and [ in either value as
-                            ' pattern characters.
-                            If strdef Like "*" & LCase(event2.VarValue) & "*" OrElse
-                            LCase(event2.VarValue) Like "*" & strdef & "*" Then
+                        If Not event2.VarValue = Nothing AndAlso event2.ParentFile IsNot Nothing AndAlso event2.ParentLine IsNot Nothing Then
+                            ' Matches case-insensitively in either direction, as plain text, and
+                            ' opens only the first matching event that has a file and line.
+                            If InStr(strdef, LCase(event2.VarValue)) > 0 OrElse
+                            InStr(LCase(event2.VarValue), strdef) > 0 Then
                                 OpenInEditor(event2.ParentFile.FilePath, True, event2.ParentLine.LineNumber)
                                 Exit For
                             End If

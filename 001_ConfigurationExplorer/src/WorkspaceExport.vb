@@ -19,10 +19,11 @@ Public Class WorkspaceExport
 
     ''' <summary>
     ''' Reads a workspace written by SaveWorkspace into wrk. A file that is missing or is not a
-    ''' saved workspace leaves wrk as it was (Nothing for the callers), and the caller reports it.
-    ''' flag is not used.
+    ''' saved workspace leaves wrk Nothing, even when it held an earlier workspace, and the caller
+    ''' reports it. flag is not used.
     ''' </summary>
     Public Shared Sub LoadWorkspace(ByVal path As String, ByRef wrk As CFGWorkspace, ByVal flag As Boolean)
+        wrk = Nothing
         Try
             Using stream As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
                 Dim formatter As New Runtime.Serialization.Formatters.Binary.BinaryFormatter

@@ -38,7 +38,8 @@ Public Class CompareTests
 
     <Fact>
     Public Sub FileThatIsNoWorkspaceLeavesNothing()
-        Dim wrk As CFGWorkspace = Nothing
+        'Not even a workspace loaded before
+        Dim wrk As New CFGWorkspace
         WorkspaceExport.LoadWorkspace(Write("text.wrk", "A = one"), wrk, False)
         Assert.Null(wrk)
     End Sub

@@ -130,6 +130,19 @@ Public Class DossierTests
         Dim history As List(Of String) = Cells("DataGridView2")
         Assert.Equal(3, history.Count)
         Assert.EndsWith("|System|$(BASE)one|/opt/app/one", history(2))
+
+        'Past event 9999 the ID keeps all its digits and still names the event.
+        Dim lines As New List(Of String)
+        For i As Integer = 1 To 5000
+            lines.Add("PAD" & i & " = " & i)
+        Next
+        lines.Add("PATH_A = late")
+        Write("main.cfg", lines.ToArray())
+        Process()
+        RefreshOpenForms()
+        Assert.StartsWith("10006|", Cells("DataGridView2")(1))
+        HistoryAction(1, "CommentLineToolStripMenuItem")
+        Assert.Equal("#PATH_A = late", File.ReadAllLines(MainFile.Replace("/", Path.DirectorySeparatorChar))(5000))
     End Sub
 
     <Fact>

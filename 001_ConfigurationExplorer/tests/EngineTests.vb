@@ -35,13 +35,19 @@ Public Class EngineTests
             "C = $(A)/sub",
             "D = ${B}",
             "E = a(x){y}""z""",
-            "B = changed"))
+            "B = changed",
+            "G = old",
+            "G : nosuchpath",
+            "H : nosuchpath"))
         Assert.Equal("zero;one;two", wrk.Get_Variable("A").Value)
         Assert.Equal("changed", wrk.Get_Variable("B").Value)
         Assert.Equal("$(A)/sub", wrk.Get_Variable("C").Value)
         Assert.Equal("zero;one;two\sub", wrk.Get_Variable("C").FinalExpansion)
         Assert.Equal("x y", wrk.Get_Variable("D").Value)
         Assert.Equal("a(x){y}""z""", wrk.Get_Variable("E").Value)
+        'A ':' sets an existing variable; a new one only to a folder or file that exists
+        Assert.Equal("nosuchpath", wrk.Get_Variable("G").Value)
+        Assert.Null(wrk.Get_Variable("H").Value)
     End Sub
     <Fact>
     Public Sub IncludesLevelsAndConditions()
@@ -66,7 +72,7 @@ Public Class EngineTests
             "%else",
             "  CMP = 7",
             "%endif",
-            "%if 7 / 2 == 3 && 10 - 3 == 7 && 1.5 + 2.7 == 4 && ""1.0"" == 1 && $(CMP) >= 7 && !defined (NOPE)",
+            "%if 7 / 2 == 3 && 10 - 3 == 7 && 1.5 + 2.7 == 4 && ""1.0"" == 1 && $(CMP) >= 7 && 8 >> 1 == 4 && !defined (NOPE)",
             "  MATH = ok",
             "%endif",
             "%level  User ")

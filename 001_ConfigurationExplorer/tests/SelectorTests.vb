@@ -121,6 +121,30 @@ Public Class SelectorTests
     End Sub
 
     <Fact>
+    Public Sub DialogsOpenOnTheSavedChoiceAndTheirBoxesReloadTheLists()
+        Dim ctl = Function(form As Object, name As String) form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+        Dim main As New MainMDIForm
+        Settings("ChosenVertical") = "SampleApp" : Settings("ChosenVerticalPath") = Path.Combine(stubs, "SampleApp")
+        Settings("ChosenUser") = "bob" : Settings("Chosen_LOCAL") = False : Settings("Chosen_OOB") = False
+        Using selector As New UserProjectSelector
+            selector.Show()
+            Windows.Forms.Application.DoEvents()
+            Assert.Equal("bob", ctl(selector, "cmbUser").Text)
+            ctl(selector, "chkLocal").Checked = True
+            Assert.Equal({"carol"}, Items(ctl(selector, "cmbUser")))
+        End Using
+
+        Settings("WRK1_ChosenVertical") = "SampleApp" : Settings("WRK1_ChosenUser") = "bob" : Settings("WRK1_ChosenProject") = "tower"
+        Using compare As New CompareSelector
+            compare.Show()
+            Windows.Forms.Application.DoEvents()
+            Assert.Equal({"SampleApp", "bob", "tower"}, {ctl(compare, "cmb_APP1").Text, ctl(compare, "cmb_User1").Text, ctl(compare, "cmb_Proj1").Text})
+            Assert.Equal({"alice", "bob"}, Items(ctl(compare, "cmb_User1")))
+        End Using
+        main.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ApplicationManagerAddsAndRemovesWhatTheSelectorLists()
         Using wizard As New AppWizard
             wizard.Show()

@@ -30,7 +30,10 @@ namespace Telerik.WinControls.RadControlSpy
             Rectangle rect = new Rectangle(this.ClientRectangle.X, this.ClientRectangle.Y,
                 this.ClientRectangle.Width - 1, this.ClientRectangle.Height - 1);
 
-            e.Graphics.DrawRectangle(new Pen(this.ForeColor), rect);
+            using (Pen pen = new Pen(this.ForeColor))
+            {
+                e.Graphics.DrawRectangle(pen, rect);
+            }
             base.OnPaint(e);
         }
 
