@@ -1253,8 +1253,8 @@ Public Class CFGFile
         End If
         'Nothing else needs to be done
 
-        If Operand_Stack.Count <> 1 Then
-            'If it has more than one thing, there is a problem with the line
+        If Operand_Stack.Count <> 1 OrElse CurrentLine.HasErrors Then
+            'If it has more than one thing, or an operator on the line failed, there is a problem with the line
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgUnableToProcessLineIf"), CurrentLine, Me)
             CurrentLine.HasErrors = True
             Exit Sub
@@ -1366,8 +1366,8 @@ Public Class CFGFile
         End If
 
         'Only processing if not already seen a true if so far
-        If Operand_Stack.Count < 1 Then
-            'If it has nothing, there is a problem with the line
+        If Operand_Stack.Count < 1 OrElse CurrentLine.HasErrors Then
+            'If it has nothing, or an operator on the line failed, there is a problem with the line
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgUnableToProcessLineElif"), CurrentLine, Me)
             CurrentLine.HasErrors = True
             Exit Sub

@@ -186,9 +186,16 @@ Public Class EngineTests
             "this is no line",
             "%if $(NOSUCH) == ""x""",
             "%endif",
+            "%if ""a"" == a && 1 == 1",
+            "  C = 1",
+            "%elif ""a"" == a && 1 == 1",
+            "  C = 2",
+            "%endif",
             "LAST = done"))
         Assert.Equal("done", wrk.Get_Variable("LAST").Value)
         Assert.Null(wrk.Get_Variable("B"))
+        'A condition with a failed operator is not taken, even when what is left of it is True
+        Assert.Null(wrk.Get_Variable("C"))
         Dim problems As New List(Of Integer)
         For Each ev As CFGEvent In wrk.CFGEvents
             If ev.EType = CFGEnums.CFGEventType.cfgCritical OrElse ev.EType = CFGEnums.CFGEventType.cfgError OrElse ev.EType = CFGEnums.CFGEventType.cfgWarning Then
