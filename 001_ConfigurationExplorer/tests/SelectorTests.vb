@@ -36,6 +36,11 @@ Public Class SelectorTests
         Selector.UserSelected(App, User, Project, local, oob, Connect.Checked, OK)
     End Sub
 
+    'A designer control of a form (Friend in the program's assembly).
+    Private Shared Function Ctl(ByVal form As Object, ByVal name As String) As Object
+        Return form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+    End Function
+
     Private Shared Function Items(ByVal box As Windows.Forms.ComboBox) As String()
         Dim list As New List(Of String)
         For Each x As Object In box.Items
@@ -122,24 +127,23 @@ Public Class SelectorTests
 
     <Fact>
     Public Sub DialogsOpenOnTheSavedChoiceAndTheirBoxesReloadTheLists()
-        Dim ctl = Function(form As Object, name As String) form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
         Dim main As New MainMDIForm
         Settings("ChosenVertical") = "SampleApp" : Settings("ChosenVerticalPath") = Path.Combine(stubs, "SampleApp")
         Settings("ChosenUser") = "bob" : Settings("Chosen_LOCAL") = False : Settings("Chosen_OOB") = False
         Using selector As New UserProjectSelector
             selector.Show()
             Windows.Forms.Application.DoEvents()
-            Assert.Equal("bob", ctl(selector, "cmbUser").Text)
-            ctl(selector, "chkLocal").Checked = True
-            Assert.Equal({"carol"}, Items(ctl(selector, "cmbUser")))
+            Assert.Equal("bob", Ctl(selector, "cmbUser").Text)
+            Ctl(selector, "chkLocal").Checked = True
+            Assert.Equal({"carol"}, Items(Ctl(selector, "cmbUser")))
         End Using
 
         Settings("WRK1_ChosenVertical") = "SampleApp" : Settings("WRK1_ChosenUser") = "bob" : Settings("WRK1_ChosenProject") = "tower"
         Using compare As New CompareSelector
             compare.Show()
             Windows.Forms.Application.DoEvents()
-            Assert.Equal({"SampleApp", "bob", "tower"}, {ctl(compare, "cmb_APP1").Text, ctl(compare, "cmb_User1").Text, ctl(compare, "cmb_Proj1").Text})
-            Assert.Equal({"alice", "bob"}, Items(ctl(compare, "cmb_User1")))
+            Assert.Equal({"SampleApp", "bob", "tower"}, {Ctl(compare, "cmb_APP1").Text, Ctl(compare, "cmb_User1").Text, Ctl(compare, "cmb_Proj1").Text})
+            Assert.Equal({"alice", "bob"}, Items(Ctl(compare, "cmb_User1")))
         End Using
         main.Dispose()
     End Sub
@@ -148,12 +152,11 @@ Public Class SelectorTests
     Public Sub ApplicationManagerAddsAndRemovesWhatTheSelectorLists()
         Using wizard As New AppWizard
             wizard.Show()
-            Dim ctl = Function(name As String) GetType(AppWizard).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(wizard)
             Dim folder As String = Path.Combine(stubs, "SampleConnectApp")
-            ctl("txtName").Text = "Added"
-            ctl("txtFolder").Text = folder
-            ctl("chkConnect").Checked = True
-            ctl("btnAdd").PerformClick()
+            Ctl(wizard, "txtName").Text = "Added"
+            Ctl(wizard, "txtFolder").Text = folder
+            Ctl(wizard, "chkConnect").Checked = True
+            Ctl(wizard, "btnAdd").PerformClick()
             Dim added As CFGEnums.Vertical = CESettings.GetVerts().Find(Function(v) v.Name = "Added")
             Assert.Equal(folder, added.ExePath)
             Assert.True(added.CONNECT)
@@ -169,14 +172,14 @@ Public Class SelectorTests
                                         Next
                                     End Sub
             closer.Start()
-            ctl("txtName").Text = " "
-            ctl("txtFolder").Text = folder
-            ctl("btnAdd").PerformClick()
+            Ctl(wizard, "txtName").Text = " "
+            Ctl(wizard, "txtFolder").Text = folder
+            Ctl(wizard, "btnAdd").PerformClick()
             closer.Dispose()
             Assert.Equal(4, CESettings.GetVerts().Count)
 
-            ctl("lvApps").Items(3).Selected = True
-            ctl("btnRemove").PerformClick()
+            Ctl(wizard, "lvApps").Items(3).Selected = True
+            Ctl(wizard, "btnRemove").PerformClick()
             Assert.Equal({"SampleApp", "SampleConnectApp", "NoFolder"}, CESettings.GetVerts().ConvertAll(Function(v) v.Name).ToArray())
         End Using
     End Sub
