@@ -61,7 +61,7 @@ Public Class CompareSelector
     ''' Radio buttons in one GroupBox switch each other, so any change in group 2 also raises
     ''' RadioButton4.CheckedChanged.
     ''' </summary>
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
+    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         If ignore_update = True Then Exit Sub
         Update_Enabled()
     End Sub
@@ -201,7 +201,7 @@ Public Class CompareSelector
         Close()
     End Sub
 
-    Private Sub GetCompare_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub CompareSelector_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' OK stays off while the combos fill, so a compare cannot start on half-filled lists.
         OK_Button.Enabled = False
         ' From here on, only the cached values below stop the events raised by the fill.

@@ -274,7 +274,7 @@ Public Class UserProjectSelector
     End Sub
 
 #Region "CONNECT"
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenAppMgrToolStripButton.Click
+    Private Sub OpenAppMgrToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenAppMgrToolStripButton.Click
         Dim wizard = New AppWizard
         If InterfaceControler.GroupWindowsInMainForm Then wizard.MdiParent = Me.Parent
         wizard.ShowDialog()

@@ -343,7 +343,7 @@ Public Class VariableDossier_old
         variablescollection = Nothing
     End Sub
 
-    Private Sub VariableReport_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub VariableDossier_old_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         TextBox1.Location = New System.Drawing.Point((Me.Width - TextBox1.Width) \ 2, TextBox1.Location.Y)
     End Sub
 
@@ -354,7 +354,7 @@ Public Class VariableDossier_old
         Next
     End Sub
 
-    Private Sub DataGridView4_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellDoubleClick
+    Private Sub DataGridView4_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
@@ -380,7 +380,7 @@ Public Class VariableDossier_old
         End With
     End Sub
 
-    Private Sub DataGridView3_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellDoubleClick
+    Private Sub DataGridView3_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellDoubleClick
         Dim aVariable As CFGVariable
 
         If Variable Is Nothing Then Exit Sub
@@ -472,7 +472,7 @@ Public Class VariableDossier_old
         End With
     End Sub
 
-    Private Sub VariableReport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub VariableDossier_old_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Pairs with AddForm in Shown, so the form is listed only while it is open.
         RemoveForm(Me)
 
@@ -486,7 +486,7 @@ Public Class VariableDossier_old
         My.Settings.Save()
     End Sub
 
-    Private Sub VariableReport_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub VariableDossier_old_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         AddForm(Me)
     End Sub
 
@@ -496,7 +496,7 @@ Public Class VariableDossier_old
         If e.KeyCode = Keys.F5 Then RefreshOpenForms()
     End Sub
 
-    Private Sub VariableReport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub VariableDossier_old_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Each new dossier opens 20 right and 28 down from the saved spot, and that spot is saved
         ' at once. A saved (100,100) gives (120,128), and the next window opens at (140,156).
         Me.Location = New Point(My.Settings.VR_Location.X + 20, My.Settings.VR_Location.Y + 28)
@@ -707,7 +707,7 @@ Public Class VariableDossier_old
         End If
     End Sub
 
-    Private Sub RichTextBox1_ReadOnlyChanged(sender As Object, e As EventArgs) Handles ConfigFileRTB.ReadOnlyChanged
+    Private Sub ConfigFileRTB_ReadOnlyChanged(sender As Object, e As EventArgs) Handles ConfigFileRTB.ReadOnlyChanged
         ConfigFileRTB.BackColor = Color.White
     End Sub
 
