@@ -19,7 +19,7 @@ Public Class CFGWorkspace
     ''' <summary>
     ''' Application, user and project, for window titles.
     ''' </summary>
-    Public ReadOnly Property Description2() As String
+    Public ReadOnly Property Description() As String
         Get
             Dim s As String = VertData.Name & " / " & VertData.User & " / " & VertData.Project
             If IsFromFile Then s = s & " (" & Utilities.GetResourceString("TXT_LoadFromWorkspaceFile") & ")"

@@ -75,7 +75,7 @@ Public Class CompareSelector
         ' The value is cached before the refill, so a later event with the same text returns
         ' early.
         App1value = cmb_APP1.Text
-        Selector1.VerticalSelected2(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
+        Selector1.VerticalSelected(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
         Cursor = Cursors.Default
     End Sub
     Private App2value As String
@@ -84,7 +84,7 @@ Public Class CompareSelector
         If cmb_APP2.Text = App2value Then Exit Sub
         Cursor = Cursors.WaitCursor
         App2value = cmb_APP2.Text
-        Selector2.VerticalSelected2(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
+        Selector2.VerticalSelected(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
         Cursor = Cursors.Default
     End Sub
     Private User1Value As String
@@ -224,7 +224,7 @@ Public Class CompareSelector
         Else
             Cursor = Cursors.WaitCursor
             Selector1.FillVerticalsCombo(cmb_APP1)
-            Selector1.VerticalSelected2(cmb_APP1, cmb_User1, chkConnect, False, False)
+            Selector1.VerticalSelected(cmb_APP1, cmb_User1, chkConnect, False, False)
             Selector1.UserSelected(cmb_APP1, cmb_User1, cmb_Proj1, False, False, chkConnect.Checked, Nothing)
             Cursor = Cursors.Default
         End If
@@ -234,7 +234,7 @@ Public Class CompareSelector
         Else
             Cursor = Cursors.WaitCursor
             Selector2.FillVerticalsCombo(cmb_APP2)
-            Selector2.VerticalSelected2(cmb_APP2, cmb_User2, chkConnect2, False, False)
+            Selector2.VerticalSelected(cmb_APP2, cmb_User2, chkConnect2, False, False)
             Selector2.UserSelected(cmb_APP2, cmb_User2, cmb_Proj2, False, False, chkConnect2.Checked, Nothing)
             Cursor = Cursors.Default
         End If
@@ -254,26 +254,26 @@ Public Class CompareSelector
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
-        Selector1.VerticalSelected2(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
+        Selector1.VerticalSelected(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
     End Sub
 
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
-        Selector1.VerticalSelected2(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
+        Selector1.VerticalSelected(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
     End Sub
     Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
-        Selector2.VerticalSelected2(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
+        Selector2.VerticalSelected(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
-        Selector2.VerticalSelected2(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
+        Selector2.VerticalSelected(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
     End Sub
 
     Private Sub chkConnect_CheckedChanged(sender As Object, e As EventArgs) Handles chkConnect.CheckedChanged
-        Selector1.VerticalSelected2(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
+        Selector1.VerticalSelected(cmb_APP1, cmb_User1, chkConnect, CheckBox1.Checked, CheckBox2.Checked)
     End Sub
 
     Private Sub chkConnect2_CheckedChanged(sender As Object, e As EventArgs) Handles chkConnect2.CheckedChanged
-        Selector2.VerticalSelected2(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
+        Selector2.VerticalSelected(cmb_APP2, cmb_User2, chkConnect2, CheckBox3.Checked, CheckBox4.Checked)
     End Sub
 
     Private Sub OnCompareSelectorLoad(sender As Object, e As EventArgs) Handles MyBase.Load

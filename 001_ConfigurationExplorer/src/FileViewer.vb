@@ -14,7 +14,7 @@ Public Class FileViewer
         Dim wrk As CFGWorkspace = Nothing
         GetWorkspace(wrk, type)
         Text = "File Viewer - " & FilenameFromPath(path)
-        If wrk IsNot Nothing Then Text = Text & " (" & wrk.Description2 & ")"
+        If wrk IsNot Nothing Then Text = Text & " (" & wrk.Description & ")"
         Size = New Size(800, 600)
         LineIndex = line
 

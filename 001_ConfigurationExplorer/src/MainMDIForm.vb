@@ -51,7 +51,7 @@ Public Class MainMDIForm
         For Each ev As CFGEvent In wrk.CFGEvents
             If ev.EType = CFGEnums.CFGEventType.cfgError OrElse ev.EType = CFGEnums.CFGEventType.cfgCritical Then errors += 1
         Next
-        StatusLabel.Text = String.Format("{0}: {1} files, {2} variables, {3} errors", wrk.Description2, wrk.Files.Count, wrk.Variables.Count, errors)
+        StatusLabel.Text = String.Format("{0}: {1} files, {2} variables, {3} errors", wrk.Description, wrk.Files.Count, wrk.Variables.Count, errors)
         If wrk.Files.Count = 0 Then
             MessageBox.Show(CType(wrk.CFGEvents(wrk.CFGEvents.Count), CFGEvent).Description, Text)
         End If

@@ -184,7 +184,7 @@ Public Class UserProjectSelector
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         With Me.Selector
-            .VerticalSelected2(Me.cmbApplication, Me.cmbUser, Me.chkConnect, Me.chkLocal.Checked, Me.chkOOB.Checked)
+            .VerticalSelected(Me.cmbApplication, Me.cmbUser, Me.chkConnect, Me.chkLocal.Checked, Me.chkOOB.Checked)
             Me.CurrentVertical = Me.cmbApplication.Text
             ' After the application changes, the first user is chosen, and Update_User then loads
             ' that user's projects.

@@ -108,7 +108,7 @@ Public Module Utilities
     ''' <summary>
     ''' The name of a level with its number, as the dossier shows it.
     ''' </summary>
-    Public Function GetLevelName2(ByVal level As Integer) As String
+    Public Function GetLevelNameWithNumber(ByVal level As Integer) As String
         Return GetLevelName(level) & " (" & CStr(level) & ")"
     End Function
 

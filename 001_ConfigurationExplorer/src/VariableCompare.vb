@@ -12,7 +12,7 @@ Public Class VariableCompare
         Dim wrk2 As CFGWorkspace = Nothing
         GetWorkspace(wrk1, CFGEnums.WorkspaceType.Compare1)
         GetWorkspace(wrk2, CFGEnums.WorkspaceType.Compare2)
-        Text = "Compare: 1 = " & wrk1.Description2 & "   2 = " & wrk2.Description2
+        Text = "Compare: 1 = " & wrk1.Description & "   2 = " & wrk2.Description
         Size = New Size(960, 560)
 
         Grid.Dock = DockStyle.Fill

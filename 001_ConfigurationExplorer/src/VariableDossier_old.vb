@@ -33,14 +33,14 @@ Public Class VariableDossier_old
         Variable = wrk.Get_Variable(VariableName)
         If Variable Is Nothing Then Exit Sub
 
-        Me.Text = GetResourceString("TXT_TitleVariableDossier_old") & wrk.Description2
+        Me.Text = GetResourceString("TXT_TitleVariableDossier_old") & wrk.Description
 
         TextBox1.Text = Variable.Name
         ' Centres the title with integer division. Width 767 and box width 736 give x = 383 − 368
         ' = 15.
         TextBox1.Location = New Point(Me.Width \ 2 - TextBox1.Width \ 2, TextBox1.Location.Y)
 
-        Label9.Text = GetLevelName2(Variable.Level)
+        Label9.Text = GetLevelNameWithNumber(Variable.Level)
 
         Label10.Text = GetResourceString("TXT_LabelUNDEFINED")
         If Variable.IsDefined = True Then Label10.Text = GetResourceString("TXT_LabelDEFINED")

@@ -62,7 +62,7 @@ Public Class WorkspaceSelector
         Fill(user, names)
     End Sub
 
-    Public Sub VerticalSelected2(ByVal app As ComboBox, ByVal user As ComboBox, ByVal connect As CheckBox, ByVal local As Boolean, ByVal oob As Boolean)
+    Public Sub VerticalSelected(ByVal app As ComboBox, ByVal user As ComboBox, ByVal connect As CheckBox, ByVal local As Boolean, ByVal oob As Boolean)
         VerticalSelected(app.Text.Trim, PathOf(app), user, connect, local, oob)
     End Sub
 

@@ -32,7 +32,7 @@ Public Class SelectorTests
     Private Sub Choose(ByVal name As String, Optional ByVal local As Boolean = False, Optional ByVal oob As Boolean = False)
         Selector.FillVerticalsCombo(App)
         App.SelectedIndex = App.FindStringExact(name)
-        Selector.VerticalSelected2(App, User, Connect, local, oob)
+        Selector.VerticalSelected(App, User, Connect, local, oob)
         Selector.UserSelected(App, User, Project, local, oob, Connect.Checked, OK)
     End Sub
 
@@ -93,7 +93,7 @@ Public Class SelectorTests
 
         Choose("SampleApp")
         Settings("Applications") = ""
-        Selector.VerticalSelected2(App, User, Connect, False, False)
+        Selector.VerticalSelected(App, User, Connect, False, False)
         Selector.UserSelected(App, User, Project, False, False, Connect.Checked, OK)
         Assert.Empty(Items(User))
         Assert.Empty(Items(Project))
