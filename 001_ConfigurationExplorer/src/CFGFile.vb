@@ -2853,8 +2853,8 @@ Public Class CFGFile
 
         Dim listOfFiles As ArrayList
         Dim foundFiles As IO.FileInfo()
-        Dim infoOfFiles As IO.FileInfo
-        Dim isFileNameWithWildCard As Boolean
+        Dim foundFile As IO.FileInfo
+        Dim hasLevelToInclude As Boolean
         Dim levelToInclude As Integer
         Dim varLevelToken As CFGToken
         Dim path_nofile As String
@@ -2867,7 +2867,7 @@ Public Class CFGFile
         'Determines if the Include statement has a $(__INCLUDE; file.cfg; 4) where 4 = levelToInclude, pops it and sets the level
         If Operand_Stack.Count > 0 Then
             If Operand_Stack.Peek.TokenType = CFGEnums.TT.ttLevelNo Then
-                isFileNameWithWildCard = True
+                hasLevelToInclude = True
                 varLevelToken = CType(Operand_Stack.Pop(), CFGToken)
                 levelToInclude = CInt(Val(varLevelToken.Value))
             End If
@@ -2905,7 +2905,7 @@ Public Class CFGFile
         filename_only = Utilities.FilenameFromPath(filename)
 
 
-        If filename = "*.cfg" AndAlso path_nofile = "" AndAlso isFileNameWithWildCard <> False Then
+        If filename = "*.cfg" AndAlso path_nofile = "" AndAlso hasLevelToInclude <> False Then
             If Operand_Stack.Count > 0 Then
                 If Operand_Stack.Peek.TokenType <> CFGEnums.TT.ttLevelNo Then
                     token = CType(Operand_Stack.Pop(), CFGToken)
@@ -2916,7 +2916,7 @@ Public Class CFGFile
                 End If
             End If
         ElseIf filename = "\*.cfg" AndAlso path_nofile = "\" Then
-            If isFileNameWithWildCard Then
+            If hasLevelToInclude Then
                 'Found a level. Now check Operand stack for Path.
                 If Operand_Stack.Count > 0 Then
                     If Operand_Stack.Peek.TokenType <> CFGEnums.TT.ttLevelNo Then
@@ -2965,35 +2965,35 @@ Public Class CFGFile
 
         'If here, processing the path done, processing the filenames
         If InStr(filename_only, "*") > 0 Then
-            Dim DinclFolder As IO.DirectoryInfo
-            DinclFolder = New IO.DirectoryInfo(path_nofile)
+            Dim includeFolder As IO.DirectoryInfo
+            includeFolder = New IO.DirectoryInfo(path_nofile)
             ' GetFiles does not guarantee any order, so wildcard includes may run in a different
             ' order on different systems. A three-letter extension in the pattern, as in "*.cfg",
             ' also matches longer extensions such as ".cfgx".
-            foundFiles = DinclFolder.GetFiles(filename_only)
-            For Each infoOfFiles In foundFiles
-                listOfFiles.Add(path_nofile & infoOfFiles.Name)
+            foundFiles = includeFolder.GetFiles(filename_only)
+            For Each foundFile In foundFiles
+                listOfFiles.Add(path_nofile & foundFile.Name)
             Next
         Else
             listOfFiles.Add(filename)
         End If
 
         'Process files in list of files
-        For Each path_nofile In listOfFiles
+        For Each includedFile As String In listOfFiles
             If ParentWorkspace.AbortProcessing Then
                 Exit Sub
             End If
 
             ' With a level, each file is processed at levelToInclude; otherwise -999 is passed in
             ' place of a level.
-            If isFileNameWithWildCard Then
-                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(path_nofile) & Utilities.GetResourceString("TXT_MsgWithLevel") & levelToInclude, CurrentLine, Me)
+            If hasLevelToInclude Then
+                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(includedFile) & Utilities.GetResourceString("TXT_MsgWithLevel") & levelToInclude, CurrentLine, Me)
                 'Call Workspace to process the file passing the current level to process
-                ParentWorkspace.Process_File(path_nofile, Me, levelToInclude)
+                ParentWorkspace.Process_File(includedFile, Me, levelToInclude)
             Else
-                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(path_nofile), CurrentLine, Me)
+                ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgInclude, Name & Utilities.GetResourceString("TXT_MsgIsIncluding") & Utilities.FilenameFromPath(includedFile), CurrentLine, Me)
                 'Call Workspace to process the file without the current level
-                ParentWorkspace.Process_File(path_nofile, Me, -999)
+                ParentWorkspace.Process_File(includedFile, Me, -999)
             End If
         Next
 
@@ -3257,15 +3257,15 @@ Public Class CFGFile
     ''' </summary>
     Public Function Verify_IF_Structure() As Boolean
 
-        Dim AStack As Stack
+        Dim nestingStack As Stack
         Dim aLine As CFGLine
 
-        'AStack used to mark start and end of if structures
+        'nestingStack used to mark start and end of if structures
         'Character 0 - IF
         'Character 1 - ELSE
         'Character 2 - ELIF
 
-        AStack = New Stack
+        nestingStack = New Stack
 
         'Check if each if, else, elif and endif component is valid
         For Each aLine In Lines
@@ -3274,40 +3274,40 @@ Public Class CFGFile
                 If .Tokens.Count > 0 Then
 
                     If .Tokens.Item(0).TokenType = CFGEnums.TT.ttIF Then
-                        AStack.Push(0)
+                        nestingStack.Push(0)
                     ElseIf .Tokens.Item(0).TokenType = CFGEnums.TT.ttELSE Then
-                        If AStack.Count = 0 Then
+                        If nestingStack.Count = 0 Then
                             'Else token found without a matching IF
                             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureElseWithoutIf"), aLine, Me)
                             Return False
-                        ElseIf AStack.Peek = 1 Then
+                        ElseIf nestingStack.Peek = 1 Then
                             'Else token found after another Else -> Invalid structure
                             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureTooManyElse"), aLine, Me)
                             Return False
                         Else
-                            AStack.Pop()
-                            AStack.Push(1)
+                            nestingStack.Pop()
+                            nestingStack.Push(1)
                         End If
                     ElseIf .Tokens.Item(0).TokenType = CFGEnums.TT.ttELIF Then
-                        If AStack.Count = 0 Then
+                        If nestingStack.Count = 0 Then
                             'ELIF statement found without an IF below -> Invalid structure
                             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureElifWithoutAnIf"), aLine, Me)
                             Return False
-                        ElseIf AStack.Peek = 1 Then
+                        ElseIf nestingStack.Peek = 1 Then
                             'An ELIF statement found within an ELSE (ELIF should be before) ->Invalid structure
                             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureElifWithinElse"), aLine, Me)
                             Return False
                         Else
-                            AStack.Pop()
-                            AStack.Push(2)
+                            nestingStack.Pop()
+                            nestingStack.Push(2)
                         End If
                     ElseIf .Tokens.Item(0).TokenType = CFGEnums.TT.ttENDIF Then
-                        If AStack.Count = 0 Then
+                        If nestingStack.Count = 0 Then
                             'An ENDIF statement found without an IF ENDIF statement to close -> Invalid structure
                             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureEndifWithoutIf"), aLine, Me)
                             Return False
                         Else
-                            AStack.Pop()
+                            nestingStack.Pop()
                         End If
                     End If
                 End If
@@ -3316,7 +3316,7 @@ Public Class CFGFile
 
         'End of lines reached in workspace
         'If stack has more than zero component then there are more IFs than ENDIFs -> Invalid structure
-        If AStack.Count > 0 Then
+        If nestingStack.Count > 0 Then
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgCritical, Utilities.GetResourceString("TXT_MsgInvalidIfElseStructureMissingEndif"), Nothing, Me)
             Return False
         End If

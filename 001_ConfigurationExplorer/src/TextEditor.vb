@@ -4,16 +4,16 @@
 Public Module TextEditor
     ''' <summary>
     ''' Opens path in the editor at line, started as: editor +line "path" (the form most editors
-    ''' take; line 0 gives just "path"). flag True opens the whole file, at the line when there is
-    ''' one (Open File In Editor, View Definition In Editor); flag False opens a line of it (Open
+    ''' take; line 0 gives just "path"). wholeFile True opens the whole file, at the line when there is
+    ''' one (Open File In Editor, View Definition In Editor); wholeFile False opens a line of it (Open
     ''' Line In Editor) and does nothing without a line. With no editor set the user is asked to
     ''' choose the program, which is then kept in the setting.
     ''' </summary>
-    Public Sub OpenInEditor(ByVal path As String, ByVal flag As Boolean, ByVal line As Integer)
+    Public Sub OpenInEditor(ByVal path As String, ByVal wholeFile As Boolean, ByVal line As Integer)
         ' The engine writes paths with '\'; another program needs this system's separator.
         Dim args As String = """" & path.Replace("\"c, IO.Path.DirectorySeparatorChar) & """"
 
-        If Not flag AndAlso line < 1 Then Exit Sub
+        If Not wholeFile AndAlso line < 1 Then Exit Sub
         If Trim(My.Settings.EditorPath) = Nothing Then
             If MessageBox.Show("No text editor is set. Choose the editor program now?", "Open In Editor", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
             Using dialog As New OpenFileDialog

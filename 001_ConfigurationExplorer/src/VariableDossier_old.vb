@@ -98,17 +98,17 @@ Public Class VariableDossier_old
             arr2 = Split(expansion.Expansion, ";")
 
             For i1 = 0 To UBound(arr2)
-                Dim i As DataRow = DataTable1.NewRow
+                Dim row As DataRow = DataTable1.NewRow
                 If i1 = 0 Then
-                    i.Item(0) = arr1(j2)
+                    row.Item(0) = arr1(j2)
                 Else
                     ' A single space marks a continuation row. ViewDefinitionInEditor walks upward
                     ' past these rows to find the item they belong to.
-                    i.Item(0) = " "
+                    row.Item(0) = " "
                 End If
-                i.Item(1) = arr2(i1).Length
-                i.Item(2) = arr2(i1)
-                DataTable1.Rows.Add(i)
+                row.Item(1) = arr2(i1).Length
+                row.Item(2) = arr2(i1)
+                DataTable1.Rows.Add(row)
             Next
         Next
 
@@ -117,7 +117,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub Build_History_Grid()
-        Dim i As DataRow
+        Dim row As DataRow
         Dim d As DataTable = New DataTable
         Dim UniqueID As String
 
@@ -139,38 +139,38 @@ Public Class VariableDossier_old
         For Each cfgev As CFGEvent In Variable.ParentWorkspace.CFGEvents
             If Not cfgev.Variable Is Nothing Then
                 If cfgev.Variable.Name = Variable.Name Then
-                    i = d.NewRow
+                    row = d.NewRow
 
                     ' Pads the UID to at least four digits, so 7 shows as 0007 and 12345 stays
                     ' 12345. The menu handlers read this column back as the key into CFGEvents.
                     UniqueID = cfgev.UID.ToString("0000")
-                    i.Item(0) = UniqueID
+                    row.Item(0) = UniqueID
 
-                    i.Item(1) = cfgev.Description
-                    If Not cfgev.ParentFile Is Nothing Then i.Item(2) = cfgev.ParentFile.FilePath
-                    If Not cfgev.ParentLine Is Nothing Then i.Item(3) = cfgev.ParentLine.LineNumber
-                    i.Item(4) = " "
+                    row.Item(1) = cfgev.Description
+                    If Not cfgev.ParentFile Is Nothing Then row.Item(2) = cfgev.ParentFile.FilePath
+                    If Not cfgev.ParentLine Is Nothing Then row.Item(3) = cfgev.ParentLine.LineNumber
+                    row.Item(4) = " "
                     ' A level of -999 or below leaves the Level cell blank.
-                    If cfgev.Level > -999 Then i.Item(4) = GetLevelName(cfgev.Level)
-                    i.Item(5) = cfgev.VarValue
-                    i.Item(6) = cfgev.VarExpansion
+                    If cfgev.Level > -999 Then row.Item(4) = GetLevelName(cfgev.Level)
+                    row.Item(5) = cfgev.VarValue
+                    row.Item(6) = cfgev.VarExpansion
 
-                    d.Rows.Add(i)
+                    d.Rows.Add(row)
                 End If
             End If
         Next
 
         ' The final-value row has '-' for ID, file and line. The history menu handlers test column
         ' 0 for '-' before using it as an event key.
-        i = d.NewRow
-        i.Item(0) = "-"
-        i.Item(1) = GetResourceString("TXT_DCFINALVALUE")
-        i.Item(2) = "-"
-        i.Item(3) = "-"
-        i.Item(4) = GetLevelName(Variable.Level)
-        i.Item(5) = Variable.Value
-        i.Item(6) = Variable.FinalExpansion
-        d.Rows.Add(i)
+        row = d.NewRow
+        row.Item(0) = "-"
+        row.Item(1) = GetResourceString("TXT_DCFINALVALUE")
+        row.Item(2) = "-"
+        row.Item(3) = "-"
+        row.Item(4) = GetLevelName(Variable.Level)
+        row.Item(5) = Variable.Value
+        row.Item(6) = Variable.FinalExpansion
+        d.Rows.Add(row)
 
         d.EndLoadData()
 
@@ -408,7 +408,7 @@ Public Class VariableDossier_old
 
 
     Private Sub GoToLineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GoToLineToolStripMenuItem.Click
-        Dim linenum As Integer
+        Dim eventUID As Integer
         Dim ev As CFGEvent
         Dim wrk As CFGWorkspace
         Dim fle As CFGFile
@@ -423,9 +423,9 @@ Public Class VariableDossier_old
 
             ' Reads the ID cell back as a number, so 0007 becomes 7 and that is the key into
             ' CFGEvents.
-            linenum = .SelectedRows(0).Cells(0).Value
+            eventUID = .SelectedRows(0).Cells(0).Value
 
-            ev = wrk.CFGEvents(linenum)
+            ev = wrk.CFGEvents(eventUID)
             fle = ev.ParentFile
             If fle Is Nothing Then Exit Sub
             If ev.ParentLine Is Nothing Then Exit Sub
@@ -443,7 +443,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub OpenFileInViewerToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Dim linenum As Integer
+        Dim eventUID As Integer
         Dim ev As CFGEvent
         Dim wrk As CFGWorkspace
         Dim fle As CFGFile
@@ -456,9 +456,9 @@ Public Class VariableDossier_old
             If .SelectedRows.Count = 0 Then Exit Sub
             If .SelectedRows(0).Cells(0).Value Is "-" Then Exit Sub
 
-            linenum = .SelectedRows(0).Cells(0).Value
+            eventUID = .SelectedRows(0).Cells(0).Value
 
-            ev = wrk.CFGEvents(linenum)
+            ev = wrk.CFGEvents(eventUID)
             fle = ev.ParentFile
             If fle Is Nothing Then Exit Sub
             If ev.ParentLine Is Nothing Then Exit Sub
@@ -547,7 +547,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub OpenFileInEditorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenFileInEditorToolStripMenuItem.Click
-        Dim linenum As Integer
+        Dim eventUID As Integer
         Dim ev As CFGEvent
         Dim wrk As CFGWorkspace
         Dim fle As CFGFile
@@ -559,9 +559,9 @@ Public Class VariableDossier_old
             If .SelectedRows.Count = 0 Then Exit Sub
             If .SelectedRows(0).Cells(0).Value Is "-" Then Exit Sub
 
-            linenum = .SelectedRows(0).Cells(0).Value
+            eventUID = .SelectedRows(0).Cells(0).Value
 
-            ev = wrk.CFGEvents(linenum)
+            ev = wrk.CFGEvents(eventUID)
             fle = ev.ParentFile
             If fle Is Nothing Then Exit Sub
             If Not ev.ParentLine Is Nothing Then
@@ -649,7 +649,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub CommentLineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CommentLineToolStripMenuItem.Click
-        Dim linenum As Integer
+        Dim eventUID As Integer
         Dim ev As CFGEvent
         Dim wrk As CFGWorkspace
         Dim fle As CFGFile
@@ -661,9 +661,9 @@ Public Class VariableDossier_old
             If .SelectedRows.Count = 0 Then Exit Sub
             If .SelectedRows(0).Cells(0).Value Is "-" Then Exit Sub
 
-            linenum = .SelectedRows(0).Cells(0).Value
+            eventUID = .SelectedRows(0).Cells(0).Value
 
-            ev = wrk.CFGEvents(linenum)
+            ev = wrk.CFGEvents(eventUID)
             fle = ev.ParentFile
             If fle Is Nothing Then Exit Sub
             If Not ev.ParentLine Is Nothing Then
