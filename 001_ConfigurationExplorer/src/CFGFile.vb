@@ -331,7 +331,7 @@ Public Class CFGFile
                 ' A skipped variable definition gets a cfgVardef event naming the variable, so the
                 ' explorer can show the definition that did not apply.
                 If line.Tokens(0).TokenType = CFGEnums.TT.ttVarName Then
-                    ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVardef, Utilities.GetResourceString("TXT_ErrNotProcessedDueToIFStructure"), line, Me, Nothing, line.Tokens(0).value)
+                    ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVardef, Utilities.GetResourceString("TXT_ErrNotProcessedDueToIFStructure"), line, Me, Nothing, line.Tokens(0).Value)
                 Else
                     ' Not processing these lines
                     ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, Utilities.GetResourceString("TXT_ErrLineIgnoredDueToIFStructure"), line, Me)
@@ -596,7 +596,7 @@ Public Class CFGFile
         If Line.IsVarDef Then
             ' The defined name is the first token; references to it on the same line are matched
             ' ignoring case.
-            Dim varname_lcase As String = LCase(Line.Tokens.Item(0).value)
+            Dim varname_lcase As String = LCase(Line.Tokens.Item(0).Value)
             For Each token As CFGToken In Line.Tokens
                 'Parent tokens should be #ttvarvalue
                 If token.TokenType = CFGEnums.TT.ttVarValue OrElse token.TokenType = CFGEnums.TT.ttVarValueCurrent Then
@@ -769,7 +769,7 @@ Public Class CFGFile
                     'This allows all functions to be treated as one token
                     .Tokens(pos).TokenType = CFGEnums.TT.ttString
                     .Tokens(pos).TokenGroup = CFGEnums.TokenGroup.tgOperand
-                    .Tokens(pos).value = "$" & Function_String
+                    .Tokens(pos).Value = "$" & Function_String
                     Exit Sub
                 Else
                     If .Tokens(counter).TokenType <> CFGEnums.TT.ttFUNCOPEN Then
@@ -825,15 +825,15 @@ Public Class CFGFile
             newName = CType(Operand_Stack.Pop(), CFGToken)
         End If
 
-        Dim variable As CFGVariable = ParentWorkspace.Get_Variable(newName.value)
+        Dim variable As CFGVariable = ParentWorkspace.Get_Variable(newName.Value)
         Dim varIsNew As Boolean = False
         If variable Is Nothing Then
             varIsNew = True
             variable = New CFGVariable(ParentWorkspace)
-            variable.Name = UCase(newName.value)
+            variable.Name = UCase(newName.Value)
             variable.Level = CurrentLevel
             ParentWorkspace.Variables.Add(variable, variable.Name)
-            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVarCreated, Utilities.GetResourceString("TXT_MsgVariableCreated"), CurrentLine, Me, variable, newName.value)
+            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVarCreated, Utilities.GetResourceString("TXT_MsgVariableCreated"), CurrentLine, Me, variable, newName.Value)
         Else
             'Checking directory variable
             If variable.IsDefined = False Then
@@ -1081,22 +1081,22 @@ Public Class CFGFile
             Exit Sub
         End If
 
-        value = CInt(Val(theToken.value))
+        value = CInt(Val(theToken.Value))
 
 
         'Supporting empty values for level name. Some builds do not have any
         'level name, so numeric levels are accepted as well in order 
         'to continue processing the file. 
-        If Char.IsDigit(theToken.value.Chars(0)) AndAlso value >= 0 AndAlso value <= 4 AndAlso theToken.value.Length = 1 Then
+        If Char.IsDigit(theToken.Value.Chars(0)) AndAlso value >= 0 AndAlso value <= 4 AndAlso theToken.Value.Length = 1 Then
             CurrentLevel = value
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgLevelChange, Utilities.GetResourceString("TXT_MsgLevelChangedTo") & CurrentLevel, CurrentLine, Me)
-        ElseIf Array.IndexOf(Level_names, (Trim(theToken.value)).ToLower()) <> -1 Then
+        ElseIf Array.IndexOf(Level_names, (Trim(theToken.Value)).ToLower()) <> -1 Then
             'The level name is supported; role and user are the last level, 4
-            CurrentLevel = Math.Min(Array.IndexOf(Level_names, (Trim(theToken.value)).ToLower()), 4)
+            CurrentLevel = Math.Min(Array.IndexOf(Level_names, (Trim(theToken.Value)).ToLower()), 4)
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgLevelChange, Utilities.GetResourceString("TXT_MsgLevelChangedTo") & CurrentLevel, CurrentLine, Me)
         Else
             'Error out, invalid LEVEL assignment
-            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgError, Utilities.GetResourceString("TXT_MsgInvalidLevelAssignment") & theToken.value, CurrentLine, Me)
+            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgError, Utilities.GetResourceString("TXT_MsgInvalidLevelAssignment") & theToken.Value, CurrentLine, Me)
             CurrentLine.HasErrors = True
         End If
 
@@ -1185,8 +1185,8 @@ Public Class CFGFile
             varExists = the_variable.IsDefined
         End If
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = varExists
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = varExists
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgCheckingVariableExistance"), the_varname) & varExists.ToString, CurrentLine, Me, the_variable, the_varname)
@@ -1220,7 +1220,7 @@ Public Class CFGFile
         End If
 
         'Get the variables with the name of the token
-        the_variable = ParentWorkspace.Get_Variable(theToken.value)
+        the_variable = ParentWorkspace.Get_Variable(theToken.Value)
         ' A locked variable stays defined; only a warning is logged.
         If Not the_variable Is Nothing Then
             If the_variable.IsLocked = False Then
@@ -1232,7 +1232,7 @@ Public Class CFGFile
             End If
         Else
             'Variable was not found or does not match any defined variable
-            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgWarning, Utilities.GetResourceString("TXT_MsgAttemptToUndefineVariableThatDoesNotExist"), CurrentLine, Me, , theToken.value)
+            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgWarning, Utilities.GetResourceString("TXT_MsgAttemptToUndefineVariableThatDoesNotExist"), CurrentLine, Me, , theToken.Value)
             Exit Sub
         End If
     End Sub
@@ -1503,8 +1503,8 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken1 = New CFGToken
-        theToken1.TokenType() = CFGEnums.TT.ttBoolean
-        theToken1.Value() = bool_result.ToString()
+        theToken1.TokenType = CFGEnums.TT.ttBoolean
+        theToken1.Value = bool_result.ToString()
         theToken1.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken1)
 
@@ -1560,8 +1560,8 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken1 = New CFGToken
-        theToken1.TokenType() = CFGEnums.TT.ttBoolean
-        theToken1.Value() = bool_result.ToString()
+        theToken1.TokenType = CFGEnums.TT.ttBoolean
+        theToken1.Value = bool_result.ToString()
         theToken1.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken1)
 
@@ -1593,7 +1593,7 @@ Public Class CFGFile
             CurrentLine.HasErrors = True
             Exit Sub
         End If
-        numVars = CInt(Val(theToken.value))
+        numVars = CInt(Val(theToken.Value))
 
         If Operand_Stack.Count < numVars Then
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgError, Utilities.GetResourceString("TXT_MsgUnableToProcessLineCONCAT"), CurrentLine, Me)
@@ -1618,8 +1618,8 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = f
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = f
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
@@ -1656,7 +1656,7 @@ Public Class CFGFile
             CurrentLine.HasErrors = True
             Exit Sub
         End If
-        numVars = CInt(Val(theToken.value))
+        numVars = CInt(Val(theToken.Value))
 
         If Operand_Stack.Count < numVars Then
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgError, Utilities.GetResourceString("TXT_MsgUnableToProcessLineBUILD"), CurrentLine, Me)
@@ -1682,8 +1682,8 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = f
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = f
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
@@ -1779,8 +1779,8 @@ Public Class CFGFile
             End Try
         End If
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = pathExists
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = pathExists
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgCheckingFileExistance"), the_path) & pathExists.ToString, CurrentLine, Me)
@@ -1832,8 +1832,8 @@ Public Class CFGFile
             pathExists = True
         End If
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = pathExists
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = pathExists
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgCheckingFileExistance"), the_path) & pathExists.ToString, CurrentLine, Me)
@@ -1862,9 +1862,9 @@ Public Class CFGFile
         End If
 
         Dim newToken As New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = path_short
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = path_short
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -1924,9 +1924,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = newpath
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = newpath
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -1990,9 +1990,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = newpath
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = newpath
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2041,9 +2041,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.Value() = newpath
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = newpath
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2094,9 +2094,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.Value() = newpath
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = newpath
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2112,9 +2112,9 @@ Public Class CFGFile
         the_path = Utilities.FilenameFromPath(the_path)
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = the_path
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = the_path
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2131,9 +2131,9 @@ Public Class CFGFile
         the_path_without_ext = Utilities.NOExtFromPath(the_path_without_ext)
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = the_path_without_ext
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = the_path_without_ext
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2149,9 +2149,9 @@ Public Class CFGFile
         the_path = Utilities.NOExtFromPath(Utilities.FilenameFromPath(the_path))
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = the_path
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = the_path
         Operand_Stack.Push(newToken)
     End Sub
     Private Sub Process_EXT()
@@ -2166,9 +2166,9 @@ Public Class CFGFile
         the_path_ext_only = Utilities.ExtFromPath(the_path_ext_only)
         'Push result back onto the stack
         newToken = New CFGToken
-        newToken.TokenType() = CFGEnums.TT.ttString
-        newToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        newToken.value() = the_path_ext_only
+        newToken.TokenType = CFGEnums.TT.ttString
+        newToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        newToken.Value = the_path_ext_only
         Operand_Stack.Push(newToken)
     End Sub
 
@@ -2181,7 +2181,6 @@ Public Class CFGFile
         Dim theToken As CFGToken
         Dim the_path_array() As String
         Dim the_path As String
-        Dim f As String
 
         the_path = Get_Path()
 
@@ -2191,13 +2190,11 @@ Public Class CFGFile
             Exit Sub
         End If
         the_path_array = Split(the_path, ";")
-        f = Nothing
-        f = the_path_array(0)
 
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
-        theToken.value() = f
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
+        theToken.Value = the_path_array(0)
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2233,8 +2230,8 @@ Public Class CFGFile
             Res = operand1 & operand2 '--> MYRES
         End If
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.value() = Res
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
         theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
     End Sub
@@ -2273,9 +2270,9 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
 
@@ -2310,9 +2307,9 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2356,9 +2353,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2398,9 +2395,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2439,9 +2436,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2482,9 +2479,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2524,9 +2521,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2563,9 +2560,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2602,9 +2599,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttString
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttString
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2651,9 +2648,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2686,9 +2683,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2727,9 +2724,9 @@ Public Class CFGFile
 
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2763,9 +2760,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
 
     End Sub
@@ -2799,9 +2796,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
     End Sub
 
@@ -2835,9 +2832,9 @@ Public Class CFGFile
         End If
         'Push result back onto the stack
         theToken = New CFGToken
-        theToken.TokenType() = CFGEnums.TT.ttBoolean
-        theToken.Value() = Res
-        theToken.TokenGroup() = CFGEnums.TokenGroup.tgOperand
+        theToken.TokenType = CFGEnums.TT.ttBoolean
+        theToken.Value = Res
+        theToken.TokenGroup = CFGEnums.TokenGroup.tgOperand
         Operand_Stack.Push(theToken)
     End Sub
 
@@ -3012,15 +3009,15 @@ Public Class CFGFile
     Private Sub Convert_Token_To_String(ByRef token As CFGToken)
         With token
             If token.TokenType = CFGEnums.TT.ttStringWithParenthesis Then
-                token.value = "(" & token.value & ")"
+                token.Value = "(" & token.Value & ")"
                 token.TokenType = CFGEnums.TT.ttString
             End If
             If token.TokenType = CFGEnums.TT.ttStringWithQuotes Then
-                token.value = Chr(34) & token.value & Chr(34)
+                token.Value = Chr(34) & token.Value & Chr(34)
                 token.TokenType = CFGEnums.TT.ttString
             End If
             If token.TokenType = CFGEnums.TT.ttStringWithBrackets Then
-                token.value = "{" & token.value & "}"
+                token.Value = "{" & token.Value & "}"
                 token.TokenType = CFGEnums.TT.ttString
             End If
             If token.TokenType <> CFGEnums.TT.ttString Then

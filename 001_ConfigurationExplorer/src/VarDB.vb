@@ -10,7 +10,7 @@ Public Class VarDB
 
         Dim SR As IO.StreamReader
         cfgfile = Utilities.GetExeFolder() & "variables.csv"
-        SR = IO.File.OpenText(Utilities.GetExeFolder() & "variables.csv")
+        SR = IO.File.OpenText(cfgfile)
         ' The first line is a header row and is read only to skip it.
         txt = Trim(SR.ReadLine())
 

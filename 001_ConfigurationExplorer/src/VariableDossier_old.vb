@@ -90,10 +90,9 @@ Public Class VariableDossier_old
         ' ,1,y) and (b,…).
         arr1 = Split(Variable.Value, ";")
 
-        Dim i1, j1 As Integer
+        Dim i1 As Integer
 
-        j1 = UBound(arr1)
-        For j2 = 0 To j1
+        For j2 = 0 To UBound(arr1)
             expansion.Expand(arr1(j2), Variable.ParentWorkspace, 4)
             arr2 = Split(expansion.Expansion, ";")
 
@@ -119,7 +118,6 @@ Public Class VariableDossier_old
     Private Sub Build_History_Grid()
         Dim row As DataRow
         Dim d As DataTable = New DataTable
-        Dim UniqueID As String
 
 
         d.Columns.Add(New DataColumn(GetResourceString("TXT_DCID")))
@@ -143,8 +141,7 @@ Public Class VariableDossier_old
 
                     ' Pads the UID to at least four digits, so 7 shows as 0007 and 12345 stays
                     ' 12345. The menu handlers read this column back as the key into CFGEvents.
-                    UniqueID = cfgev.UID.ToString("0000")
-                    row.Item(0) = UniqueID
+                    row.Item(0) = cfgev.UID.ToString("0000")
 
                     row.Item(1) = cfgev.Description
                     If Not cfgev.ParentFile Is Nothing Then row.Item(2) = cfgev.ParentFile.FilePath
