@@ -320,7 +320,6 @@ Public Class CFGFile
                         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, Utilities.GetResourceString("TXT_ErrLineIgnoredDueToIFStructure"), line, Me)
                         'Prevents the ELIF start from adding another 
                         'to the indent count.
-                        'See PR #6.
                         If CurrentLine.Indent > 0 Then
                             CurrentLine.Indent -= 1
                         End If
@@ -351,7 +350,6 @@ Public Class CFGFile
                         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, Utilities.GetResourceString("TXT_ErrLineIgnoredDueToIFStructure"), line, Me)
                         'Prevents the ELIF start from adding another 
                         'to the indent count.
-                        'See PR #6.
                         If CurrentLine.Indent > 0 Then
                             CurrentLine.Indent -= 1
                         End If
@@ -1323,7 +1321,6 @@ Public Class CFGFile
         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgIfStructureIsSet"), ProcessNextLine()), CurrentLine, Me)
         'Prevents the ELSE start from adding another 
         'to the indent count.
-        'See PR #6.
         If CurrentLine.Indent > 0 Then
             CurrentLine.Indent -= 1
         End If
@@ -1343,7 +1340,6 @@ Public Class CFGFile
             ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgIfStructureIsSet"), ProcessNextLine()), CurrentLine, Me)
             'Prevents the ENDIF start from adding another 
             'to the indent count.
-            'See PR #6.
             If CurrentLine.Indent > 0 Then
                 CurrentLine.Indent -= 1
             End If
@@ -1399,7 +1395,6 @@ Public Class CFGFile
         ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgMessage, String.Format(Utilities.GetResourceString("TXT_MsgIfStructureIsSet"), ProcessNextLine()), CurrentLine, Me)
         'Prevents the ELIF start from adding another 
         'to the indent count.
-        'See PR #6.
         If CurrentLine.Indent > 0 Then
             CurrentLine.Indent -= 1
         End If
