@@ -35,7 +35,6 @@ Imports System.Environment
     Private Sub Process_Line(ByRef line As CFGLine)
         Dim s() As String
         Dim i As Integer
-        Dim val As String
         Dim tok As CFGToken
 
         Operand_Stack = New Stack
@@ -89,8 +88,7 @@ Imports System.Environment
                     OrElse tok.TokenType = CFGEnums.TT.ttStringWithQuotes Then
             Convert_Token_To_String(tok)
         End If
-        val = tok.Value
-        s = Split(val, ";")
+        s = Split(tok.Value, ";")
         For i = 0 To UBound(s)
             ' For segments of three or more characters, the first two characters are kept as they
             ' are and every doubled backslash after them becomes one. This keeps a leading UNC

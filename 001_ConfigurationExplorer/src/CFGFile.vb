@@ -803,7 +803,7 @@ Public Class CFGFile
         ' an upper-cased name, with an event, before any value is set. An existing one that was
         ' undefined is marked defined again before the lock check.
         Dim varValue As CFGToken
-        Dim newName As CFGToken
+        Dim nameToken As CFGToken
 
         ' An empty stack means earlier operators on the line consumed the operands or failed to
         ' push a result.
@@ -815,23 +815,23 @@ Public Class CFGFile
             'Just variable, no value
             ' :MyVariable= 
             varValue = Nothing
-            newName = CType(Operand_Stack.Pop(), CFGToken)
+            nameToken = CType(Operand_Stack.Pop(), CFGToken)
         Else
             'Standard defn
             ' :MyVariable=10
             varValue = CType(Operand_Stack.Pop(), CFGToken)
-            newName = CType(Operand_Stack.Pop(), CFGToken)
+            nameToken = CType(Operand_Stack.Pop(), CFGToken)
         End If
 
-        Dim variable As CFGVariable = ParentWorkspace.Get_Variable(newName.Value)
+        Dim variable As CFGVariable = ParentWorkspace.Get_Variable(nameToken.Value)
         Dim varIsNew As Boolean = False
         If variable Is Nothing Then
             varIsNew = True
             variable = New CFGVariable(ParentWorkspace)
-            variable.Name = UCase(newName.Value)
+            variable.Name = UCase(nameToken.Value)
             variable.Level = CurrentLevel
             ParentWorkspace.Variables.Add(variable, variable.Name)
-            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVarCreated, Utilities.GetResourceString("TXT_MsgVariableCreated"), CurrentLine, Me, variable, newName.Value)
+            ParentWorkspace.AddEvent(CFGEnums.CFGEventType.cfgVarCreated, Utilities.GetResourceString("TXT_MsgVariableCreated"), CurrentLine, Me, variable, nameToken.Value)
         Else
             'Checking directory variable
             If variable.IsDefined = False Then

@@ -74,7 +74,7 @@ Public Class VariableDossier_old
 
     Private Sub Build_Value_Grid()
         Dim DataTable1 As New DataTable
-        Dim arr1(), arr2() As String
+        Dim items(), parts() As String
         Dim expansion As New CFGExpansion
 
         If Variable Is Nothing Then Exit Sub
@@ -88,25 +88,25 @@ Public Class VariableDossier_old
         ' Each ';'-separated item is expanded on its own, and each ';'-separated part of its
         ' expansion gets a row. Value "a;b", with a expanding to "x;y", gives rows (a,1,x), (
         ' ,1,y) and (b,…).
-        arr1 = Split(Variable.Value, ";")
+        items = Split(Variable.Value, ";")
 
-        Dim i1 As Integer
+        Dim partIndex As Integer
 
-        For j2 = 0 To UBound(arr1)
-            expansion.Expand(arr1(j2), Variable.ParentWorkspace, 4)
-            arr2 = Split(expansion.Expansion, ";")
+        For itemIndex = 0 To UBound(items)
+            expansion.Expand(items(itemIndex), Variable.ParentWorkspace, 4)
+            parts = Split(expansion.Expansion, ";")
 
-            For i1 = 0 To UBound(arr2)
+            For partIndex = 0 To UBound(parts)
                 Dim row As DataRow = DataTable1.NewRow
-                If i1 = 0 Then
-                    row.Item(0) = arr1(j2)
+                If partIndex = 0 Then
+                    row.Item(0) = items(itemIndex)
                 Else
                     ' A single space marks a continuation row. ViewDefinitionInEditor walks upward
                     ' past these rows to find the item they belong to.
                     row.Item(0) = " "
                 End If
-                row.Item(1) = arr2(i1).Length
-                row.Item(2) = arr2(i1)
+                row.Item(1) = parts(partIndex).Length
+                row.Item(2) = parts(partIndex)
                 DataTable1.Rows.Add(row)
             Next
         Next
@@ -605,7 +605,7 @@ Public Class VariableDossier_old
     Private Sub ViewDefinitionInEditorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewDefinitionInEditorToolStripMenuItem.Click
         Dim i As Integer
         Dim strdef As String
-        Dim event2 As CFGEvent
+        Dim cfgev As CFGEvent
 
         If Variable Is Nothing Then Exit Sub
         Try
@@ -625,15 +625,15 @@ Public Class VariableDossier_old
                 If strdef = Nothing Then Exit Sub
             End With
 
-            For Each event2 In Variable.ParentWorkspace.CFGEvents
-                If Not event2.Variable Is Nothing Then
-                    If event2.Variable.Name = Variable.Name Then
-                        If Not event2.VarValue = Nothing AndAlso event2.ParentFile IsNot Nothing AndAlso event2.ParentLine IsNot Nothing Then
+            For Each cfgev In Variable.ParentWorkspace.CFGEvents
+                If Not cfgev.Variable Is Nothing Then
+                    If cfgev.Variable.Name = Variable.Name Then
+                        If Not cfgev.VarValue = Nothing AndAlso cfgev.ParentFile IsNot Nothing AndAlso cfgev.ParentLine IsNot Nothing Then
                             ' Matches case-insensitively in either direction, as plain text, and
                             ' opens only the first matching event that has a file and line.
-                            If InStr(strdef, LCase(event2.VarValue)) > 0 OrElse
-                            InStr(LCase(event2.VarValue), strdef) > 0 Then
-                                OpenInEditor(event2.ParentFile.FilePath, True, event2.ParentLine.LineNumber)
+                            If InStr(strdef, LCase(cfgev.VarValue)) > 0 OrElse
+                            InStr(LCase(cfgev.VarValue), strdef) > 0 Then
+                                OpenInEditor(cfgev.ParentFile.FilePath, True, cfgev.ParentLine.LineNumber)
                                 Exit For
                             End If
                         End If
