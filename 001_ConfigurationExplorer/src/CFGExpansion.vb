@@ -479,13 +479,12 @@ Imports System.Environment
     End Sub
     '------------------------------------------
     Private Sub Process_BASENAME()
-        Dim path, path_2 As String
+        Dim path As String
         Dim t As CFGToken
 
         path = Get_Path()
         If path = "~error" Then Exit Sub
-        path_2 = Utilities.FilenameFromPath(path)
-        path = Utilities.NOExtFromPath(path_2)
+        path = Utilities.NOExtFromPath(Utilities.FilenameFromPath(path))
         t = New CFGToken
         t.TokenType = CFGEnums.TT.ttString
         t.TokenGroup = CFGEnums.TokenGroup.tgOperand
@@ -519,7 +518,6 @@ Imports System.Environment
         ' there.
         s = Split(path, ";")
 
-        path = Nothing
         path = s(0)
 
         t = New CFGToken
