@@ -258,7 +258,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub Build_Child_Grid()
-        Dim variablescollection As New Collection
+        Dim variablescollection As Collection
         Dim dTable As New DataTable
         Dim d As DataRow
 
@@ -299,7 +299,7 @@ Public Class VariableDossier_old
     End Sub
 
     Private Sub Build_Parent_Grid()
-        Dim variablescollection As New Collection
+        Dim variablescollection As Collection
         Dim dTable As New DataTable
         Dim d As DataRow
 
