@@ -2835,7 +2835,7 @@ Public Class CFGFile
 
 
     ''' <summary>
-    ''' A ttLevelNo on top gives the level for the included files and sets isFileNameWithWildCard;
+    ''' A ttLevelNo on top gives the level for the included files and sets hasLevelToInclude;
     ''' the operand under it is the name. For "*.cfg" or "\*.cfg" given with a level, one more
     ''' string operand, if there is one, is taken as the folder: "C:\inc" with "*.cfg" gives
     ''' "C:\inc\*.cfg". Each matched file is fully processed through ParentWorkspace.Process_File
